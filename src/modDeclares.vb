@@ -196,12 +196,12 @@ Module modDeclares
     Public Sub AppendColorTagsLine(rtb As RichTextBox, cText As String, clr As Color)
         If rtb.TextLength > 0 Then cText = vbLf & cText
         For Each part As String In Regex.Split(cText, "(<[^<>]*>)")
-            rtb.SelectionStart = rtb.TextLength
-            rtb.SelectionLength = 0
+            Dim start As Integer = rtb.TextLength
+            rtb.AppendText(part)
+            rtb.Select(start, rtb.TextLength - start)
             rtb.SelectionColor = If(Regex.IsMatch(part, "^<[^<>]*>$"), Color.Orange, clr)
-            rtb.SelectedText = part
         Next
-        rtb.SelectionStart = rtb.TextLength
+        rtb.Select(rtb.TextLength, 0)
         rtb.ScrollToCaret()
     End Sub
 
