@@ -9,9 +9,10 @@ Public Class FrmMainTests
     Public Sub SearchListsEachConverterThatAnswers()
         Using converter As New UdpClient(1092)
             Dim requestFrom As IPEndPoint = Nothing
+            Dim request As Byte() = Nothing
             Dim answer As New Thread(Sub()
                                          Dim remote As New IPEndPoint(IPAddress.Any, 0)
-                                         Assert.Equal(New Byte() {0, 0, 1}, converter.Receive(remote))
+                                         request = converter.Receive(remote)
                                          requestFrom = remote
                                          Dim reply As Byte() = HexStringToByteArray(Packet())
                                          converter.Send(reply, reply.Length, remote)
@@ -23,6 +24,7 @@ Public Class FrmMainTests
                 Dim item = Find(Of ListView)(frm, "ListViewConverters").Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "TestConv")
                 Assert.Equal(requestFrom.Address.ToString(), item.SubItems(1).Text)
                 Assert.Equal("28:7A:BE:00:00:01", item.SubItems(2).Text)
+                Assert.Equal(New Byte() {0, 0, 1}, request)
                 Assert.NotEqual(64058, requestFrom.Port)
             End Using
         End Using

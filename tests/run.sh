@@ -21,7 +21,7 @@ exec 3>"$work/in"
 trap 'exec 3>&-; kill $standin 2>/dev/null; netns_down rct; rm -rf "$work"' EXIT
 export STANDIN_IN="$work/in" STANDIN_OUT="$work/out" CONVERTER_IP=10.47.0.2 MONO_IOMAP=all
 runner=$(find "$(dotnet nuget locals global-packages -l | sed 's/^[^:]*: //')/xunit.runner.console/2.9.3" -name xunit.console.exe -path '*net472*')
-ip netns exec rct-pc xvfb-run -a mono "$runner" tests/bin/Debug/net48/RemoraConfigurator.Tests.dll -parallel none -noshadow "$@" | tee "$work/result"
+ip netns exec rct-pc timeout 900 xvfb-run -a mono "$runner" tests/bin/Debug/net48/RemoraConfigurator.Tests.dll -parallel none -noshadow "$@" | tee "$work/result"
 status=${PIPESTATUS[0]}
 grep -oE 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+' "$work/result" |
   awk '{t=$2+0; e=$4+0; f=$6+0; print "xunit: " t-e-f " passed, " e+f " failed"}'
