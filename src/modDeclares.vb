@@ -195,11 +195,13 @@ Module modDeclares
     ''' </summary>
     Public Sub AppendColorTagsLine(rtb As RichTextBox, cText As String, clr As Color)
         If rtb.TextLength > 0 Then cText = vbLf & cText
-        For Each part As String In Regex.Split(cText, "(<[^<>]*>)")
-            Dim start As Integer = rtb.TextLength
-            rtb.AppendText(part)
-            rtb.Select(start, rtb.TextLength - start)
-            rtb.SelectionColor = If(Regex.IsMatch(part, "^<[^<>]*>$"), Color.Orange, clr)
+        Dim start As Integer = rtb.TextLength
+        rtb.AppendText(cText)
+        rtb.Select(start, cText.Length)
+        rtb.SelectionColor = clr
+        For Each tag As Match In Regex.Matches(cText, "<[^<>]*>")
+            rtb.Select(start + tag.Index, tag.Length)
+            rtb.SelectionColor = Color.Orange
         Next
         rtb.Select(rtb.TextLength, 0)
         rtb.ScrollToCaret()

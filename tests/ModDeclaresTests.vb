@@ -58,12 +58,19 @@ Public Class ModDeclaresTests
         Using rtb As New RichTextBox()
             AppendColorTagsLine(rtb, "first", Color.White)
             AppendColorTagsLine(rtb, "ok<CR>", Color.LightGreen)
-            Assert.Equal({"first", "ok<CR>"}, rtb.Lines)
+            AppendColorTagsLine(rtb, "ab<ESC>[0m", Color.White)
+            Assert.Equal({"first", "ok<CR>", "ab<ESC>[0m"}, rtb.Lines)
             rtb.Select(6, 2)
             Dim textColour As Color = rtb.SelectionColor
             rtb.Select(8, 4)
             Assert.Equal(Color.LightGreen.ToArgb(), textColour.ToArgb())
-            Assert.NotEqual(textColour.ToArgb(), rtb.SelectionColor.ToArgb())
+            Dim tagColour As Color = rtb.SelectionColor
+            Assert.NotEqual(textColour.ToArgb(), tagColour.ToArgb())
+            ' A tag with text after it on a later line: the tag, then the text, each in its own colour.
+            For i As Integer = 0 To 9
+                rtb.Select(13 + i, 1)
+                Assert.Equal(If(i >= 2 AndAlso i <= 6, tagColour, Color.White).ToArgb(), rtb.SelectionColor.ToArgb())
+            Next
         End Using
     End Sub
 
