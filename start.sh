@@ -4,6 +4,8 @@
 # device's serial side. When the stand-in ends (Ctrl+D or Ctrl+C), the program ends too.
 set -u
 cd "$(dirname "$0")"
+. ./install.sh
+install_missing mono-complete iproute2 || exit 1
 . ./netns.sh
 [ -f src/bin/Debug/net48/RemoraConfigurator.exe ] && [ -f stubs/ConverterStandIn/bin/Debug/net48/ConverterStandIn.exe ] ||
   { dotnet build src && dotnet build stubs/ConverterStandIn; } >/dev/null || exit 1

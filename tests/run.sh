@@ -4,9 +4,8 @@
 # No broadcast leaves the machine.
 set -u
 cd "$(dirname "$0")/.."
-need=""
-for p in mono-complete xvfb xauth iproute2; do dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"; done
-[ -z "$need" ] || { apt-get update && DEBIAN_FRONTEND=noninteractive apt-get install -y $need; } || exit 1
+. ./install.sh
+install_missing mono-complete xvfb xauth iproute2 || exit 1
 dotnet build stubs/ConverterStandIn -v q -nologo && dotnet build tests -v q -nologo || exit 1
 . ./netns.sh
 work=$(mktemp -d)
