@@ -80,8 +80,8 @@ Public Class frmEdit
         If modDeclares.IsValidIPv4(TextBoxDestinationIP.Text) Then
             s3 = ReplaceString(s3, 31, modDeclares.IpToHex(TextBoxDestinationIP.Text))
         End If
-        ' CType throws on text that is not a whole number. Update is only enabled after the port
-        ' boxes pass IsValidPort.
+        ' CType throws on text that is not a whole number. Update and Save config are only enabled
+        ' after the port boxes pass IsValidPort.
         s3 = ReplaceString(s3, 39, modDeclares.DecimalToHex(CType(TextBoxLocalPort.Text, Integer), 4))
         s3 = ReplaceString(s3, 43, modDeclares.DecimalToHex(CType(TextBoxDestinationPort.Text, Integer), 4))
         ' Combo boxes send their SelectedIndex, not the item text, so the order of Items in the
@@ -225,7 +225,7 @@ Public Class frmEdit
 
     ''' <summary>
     ''' A White background is the only record that a box passed validation. The destination IP box
-    ''' is not part of this check.
+    ''' is not part of this check. Save config follows Update, as both build the packet from the boxes.
     ''' </summary>
     Public Sub ValidateButtonSave()
         ButtonSave.Enabled = False
@@ -238,6 +238,7 @@ Public Class frmEdit
            TextBoxWebConfigPort.BackColor = Color.White Then
             ButtonSave.Enabled = True
         End If
+        ButtonSaveConfig.Enabled = ButtonSave.Enabled
 
     End Sub
 
@@ -351,6 +352,7 @@ Public Class frmEdit
             foreColor = backColor
             e.Graphics.DrawString(combo.Items(index).ToString(), e.Font, foreColor, e.Bounds, StringFormat.GenericDefault)
         End If
+        backColor.Dispose()
     End Sub
 
 

@@ -90,6 +90,10 @@ Public Class FrmEditTests
             frm.TextBoxDeviceName.Text = "Saved"
             frm.TextBoxLocalPort.Text = "5001"
             frm.ComboBoxParity.SelectedIndex = 2
+            frm.TextBoxDestinationPort.Text = "40x2"
+            frm.ButtonSaveConfig.PerformClick()
+            Assert.False(File.Exists(path))
+            frm.TextBoxDestinationPort.Text = "4002"
             Dim messages = AnswerDialogs(frm, path)
             frm.ButtonSaveConfig.PerformClick()
             Assert.Equal({"Settings saved successfully!"}, messages)
