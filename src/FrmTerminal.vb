@@ -128,6 +128,7 @@ Public Class FrmTerminal
                         ' in the not-connected state.
                         tcpClientConnected = True
                     Catch ex As Exception
+                        tcpClientClient.Close()
                         Me.AddToRichTextbox(RichTextBoxReceive, "Connection failed.", Color.Red)
 
                     End Try
@@ -202,17 +203,25 @@ Public Class FrmTerminal
             Case "PCisUDP"
 
                 If Not UdpServerRunning Then
-                    If UDPlistenPort = UDPSendPort Then
-                        udpReceiver = New UdpClient(UDPlistenPort)
-                        ' When both ports are equal one socket serves both directions, because
-                        ' binding a second UdpClient to a port already in use would fail.
-                        udpSender = udpReceiver
-                    Else
-                        udpReceiver = New UdpClient(UDPlistenPort)
-                        ' The sender is bound locally to the send port, so outgoing datagrams
-                        ' leave from the same port number they are addressed to.
-                        udpSender = New UdpClient(UDPSendPort)
-                    End If
+                    Try
+                        If UDPlistenPort = UDPSendPort Then
+                            udpReceiver = New UdpClient(UDPlistenPort)
+                            ' When both ports are equal one socket serves both directions, because
+                            ' binding a second UdpClient to a port already in use would fail.
+                            udpSender = udpReceiver
+                        Else
+                            udpReceiver = New UdpClient(UDPlistenPort)
+                            ' The sender is bound locally to the send port, so outgoing datagrams
+                            ' leave from the same port number they are addressed to.
+                            udpSender = New UdpClient(UDPSendPort)
+                        End If
+                    Catch ex As Exception
+                        ' A port is already in use. The receiver may already hold its port, so it
+                        ' is closed, and the terminal stays stopped.
+                        If udpReceiver IsNot Nothing Then udpReceiver.Close()
+                        Me.AddToRichTextbox(RichTextBoxReceive, "Error : " & ex.Message, Color.Red)
+                        Exit Sub
+                    End Try
                     UdpServerRunning = True
                     updServerThread = New Thread(AddressOf UDPReceiveLoop)
                     updServerThread.IsBackground = True
@@ -253,13 +262,19 @@ Public Class FrmTerminal
             Case "PCisUDPMulti"
 
                 If Not UdpServerRunning Then
-                    If UDPlistenPort = UDPSendPort Then
-                        udpReceiver = New UdpClient(UDPlistenPort)
-                        udpSender = udpReceiver
-                    Else
-                        udpReceiver = New UdpClient(UDPlistenPort)
-                        udpSender = New UdpClient(UDPSendPort)
-                    End If
+                    Try
+                        If UDPlistenPort = UDPSendPort Then
+                            udpReceiver = New UdpClient(UDPlistenPort)
+                            udpSender = udpReceiver
+                        Else
+                            udpReceiver = New UdpClient(UDPlistenPort)
+                            udpSender = New UdpClient(UDPSendPort)
+                        End If
+                    Catch ex As Exception
+                        If udpReceiver IsNot Nothing Then udpReceiver.Close()
+                        Me.AddToRichTextbox(RichTextBoxReceive, "Error : " & ex.Message, Color.Red)
+                        Exit Sub
+                    End Try
                     UdpServerRunning = True
                     ' Only the receiver joins the group. Sends below still go to _cIP, not to the
                     ' group address.
@@ -361,10 +376,14 @@ Public Class FrmTerminal
         ' both.
         tcpServerlistening = True
 
-        ' Enable sending on GroupBoxSend
-        Me.Invoke(Sub()
-                      GroupBoxSend.Enabled = True
-                  End Sub)
+        ' Enable sending on GroupBoxSend. Exceptions are ignored, as when the form is already
+        ' closed while its listener still accepts.
+        Try
+            Me.Invoke(Sub()
+                          GroupBoxSend.Enabled = True
+                      End Sub)
+        Catch ex As Exception
+        End Try
 
         tcpServerConnectedClient = client
 
@@ -379,12 +398,23 @@ Public Class FrmTerminal
                 If bytesRead > 0 Then
                     Dim message = System.Text.Encoding.UTF8.GetString(incomingdata, 0, bytesRead)
                     Me.AddToRichTextbox(RichTextBoxReceive, message, Color.White)
+                Else
+                    ' Zero bytes means the client closed its connection, which is handled below
+                    ' like a failed read.
+                    Throw New IO.IOException("The client closed the connection.")
                 End If
             Catch ex As Exception
-                Me.Invoke(Sub()
-                              GroupBoxSend.Enabled = False
-                          End Sub)
-                tcpServerlistening = False
+                ' Only this client is lost. The listener keeps running, so the state stays
+                ' listening and the converter can connect again.
+                client.Close()
+                Try
+                    Me.Invoke(Sub()
+                                  GroupBoxSend.Enabled = False
+                              End Sub)
+                Catch
+                    ' As above, the form may already be closed.
+                End Try
+                Exit While
             End Try
         End While
     End Sub
@@ -400,6 +430,13 @@ Public Class FrmTerminal
                         Dim message As String = Encoding.ASCII.GetString(buffer, 0, bytesRead)
                         Me.AddToRichTextbox(RichTextBoxReceive, message, Color.White)
 
+                    Else
+                        ' Zero bytes means the converter closed the connection: sending is turned
+                        ' off until Stop and Start connect again.
+                        Me.Invoke(Sub()
+                                      GroupBoxSend.Enabled = False
+                                  End Sub)
+                        Exit While
                     End If
                 End If
             Catch ex As Exception

@@ -1,6 +1,7 @@
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
+Imports System.Threading
 Imports Remora_Configurator
 
 Public Class FrmTerminalTests
@@ -48,6 +49,8 @@ Public Class FrmTerminalTests
                 frm.TextBoxSend.Text = "go\x07"
                 frm.ButtonSend.PerformClick()
                 Assert.Equal("go" & ChrW(7), ReadBytes(device.GetStream(), 3))
+                device.Close()
+                Assert.True(Pump(Function() Not frm.GroupBoxSend.Enabled))
                 frm.ButtonStart.PerformClick()
                 Assert.Equal("Start", frm.ButtonStart.Text)
             End Using
@@ -88,9 +91,19 @@ Public Class FrmTerminalTests
             frm.ButtonSend.PerformClick()
             Assert.Equal(ChrW(2) & "go", ReadBytes(device.GetStream(), 3))
             Assert.DoesNotContain("destination in not this PC", frm.RichTextBoxReceive.Text)
-            frm.ButtonStart.PerformClick()
             device.Close()
+            Assert.True(Pump(Function() Not frm.GroupBoxSend.Enabled))
+            frm.ButtonStart.PerformClick()
+            Assert.True(Shows(frm, "Server stopped."))
+            Assert.Equal("Start", frm.ButtonStart.Text)
+            frm.ButtonStart.PerformClick()
         End Using
+        ' The terminal was closed while it listened. The converter connecting and leaving again
+        ' must not end the test run with an exception on a reader thread.
+        Using device As New TcpClient("127.0.0.1", 4102)
+            Thread.Sleep(300)
+        End Using
+        Thread.Sleep(300)
     End Sub
 
     <Fact>
@@ -109,6 +122,14 @@ Public Class FrmTerminalTests
     <InlineData("03")>
     Public Sub ConverterInUdpMode_ExchangesTextBothWays(mode As String)
         Using frm = OpenTerminal(SetStandInMode(mode), ConverterIP)
+            ' The terminal sends from the converter's own port, 4001; while another program holds
+            ' it, Start fails.
+            Using sendPortTaken As New Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp) With {.ExclusiveAddressUse = True}
+                sendPortTaken.Bind(New IPEndPoint(IPAddress.Any, 4001))
+                frm.ButtonStart.PerformClick()
+                Assert.True(Shows(frm, "Error : "))
+                Assert.Equal("Start", frm.ButtonStart.Text)
+            End Using
             frm.ButtonStart.PerformClick()
             StandInTypes("from device " & mode & "\x0d")
             Assert.True(Shows(frm, "from device " & mode & "<CR>"))
