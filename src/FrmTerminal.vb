@@ -16,7 +16,7 @@ Public Class FrmTerminal
 
     Private tcpServerlistenThread As Thread
     Private tcpClientreceiveThread As Thread
-    Dim updServerThread As Thread
+    Dim udpServerThread As Thread
 
     Private tcpServerlistener As TcpListener
     Private tcpServerStream As NetworkStream
@@ -223,9 +223,9 @@ Public Class FrmTerminal
                         Exit Sub
                     End Try
                     UdpServerRunning = True
-                    updServerThread = New Thread(AddressOf UDPReceiveLoop)
-                    updServerThread.IsBackground = True
-                    updServerThread.Start()
+                    udpServerThread = New Thread(AddressOf UDPReceiveLoop)
+                    udpServerThread.IsBackground = True
+                    udpServerThread.Start()
                     Me.AddToRichTextbox(RichTextBoxReceive, "Server listening on " & _cIP & " at port " & UDPlistenPort, Color.Yellow)
                     Me.AddToRichTextbox(RichTextBoxReceive, "Server will send on UPD port " & UDPSendPort & " to IP  " & _cIP, Color.Yellow)
                     ButtonStart.Text = "Stop"
@@ -236,8 +236,8 @@ Public Class FrmTerminal
                 Else
 
                     Me.AddToRichTextbox(RichTextBoxReceive, "UPD ports closed", Color.Red)
-                    If updServerThread IsNot Nothing AndAlso updServerThread.IsAlive Then
-                        updServerThread.Join(500)
+                    If udpServerThread IsNot Nothing AndAlso udpServerThread.IsAlive Then
+                        udpServerThread.Join(500)
                     End If
 
                     Try
@@ -279,9 +279,9 @@ Public Class FrmTerminal
                     ' Only the receiver joins the group. Sends below still go to _cIP, not to the
                     ' group address.
                     udpReceiver.JoinMulticastGroup(Parse(_cGroupIP))
-                    updServerThread = New Thread(AddressOf UDPReceiveLoop)
-                    updServerThread.IsBackground = True
-                    updServerThread.Start()
+                    udpServerThread = New Thread(AddressOf UDPReceiveLoop)
+                    udpServerThread.IsBackground = True
+                    udpServerThread.Start()
                     Me.AddToRichTextbox(RichTextBoxReceive, "Server listening on " & _cGroupIP & " at port " & UDPlistenPort, Color.Yellow)
                     Me.AddToRichTextbox(RichTextBoxReceive, "Server will send on UPD port " & UDPSendPort & " to IP  " & _cGroupIP, Color.Yellow)
                     ButtonStart.Text = "Stop"
@@ -292,8 +292,8 @@ Public Class FrmTerminal
                 Else
 
                     Me.AddToRichTextbox(RichTextBoxReceive, "UPD ports closed", Color.Red)
-                    If updServerThread IsNot Nothing AndAlso updServerThread.IsAlive Then
-                        updServerThread.Join(500)
+                    If udpServerThread IsNot Nothing AndAlso udpServerThread.IsAlive Then
+                        udpServerThread.Join(500)
                     End If
 
                     Try
@@ -457,7 +457,7 @@ Public Class FrmTerminal
 
             If tcpServerConnectedClient IsNot Nothing AndAlso tcpServerStream IsNot Nothing Then
                 ' Writing runs on a worker thread so a stalled client does not freeze the UI.
-                Dim sendThread As New Thread(AddressOf SendAndReceiveResponse)
+                Dim sendThread As New Thread(AddressOf SendToClient)
                 sendThread.IsBackground = True
                 sendThread.Start(cmd)
             End If
@@ -487,12 +487,12 @@ Public Class FrmTerminal
 
         End If
     End Sub
-    Private Sub SendAndReceiveResponse(oMessage As String)
+    Private Sub SendToClient(cMessage As String)
 
         Try
 
             ' Send the command
-            Dim data As Byte() = System.Text.Encoding.UTF8.GetBytes(oMessage)
+            Dim data As Byte() = System.Text.Encoding.UTF8.GetBytes(cMessage)
             ' Only writes. Any reply arrives through the HandleClient reader thread.
             tcpServerStream.Write(data, 0, data.Length)
 
@@ -520,7 +520,6 @@ Public Class FrmTerminal
             'initialize
             rtb.SelectionStart = rtb.TextLength
             rtb.SelectionLength = 0
-            Dim lineNumberBeforeAppend As Integer = rtb.GetLineFromCharIndex(rtb.TextLength)
 
             ' Nothing for a Color is Color.Empty, so callers that pass no color get white.
             If clr = Nothing Then clr = Color.White
@@ -537,7 +536,7 @@ Public Class FrmTerminal
 
             ' Unlike the preset buttons, this sends without checking for a connected client; the
             ' worker thread reports the failure.
-            Dim sendThread As New Thread(AddressOf SendAndReceiveResponse)
+            Dim sendThread As New Thread(AddressOf SendToClient)
             sendThread.IsBackground = True
             sendThread.Start(ReplaceHexWithAscii(TextBoxSend.Text))
 
@@ -571,7 +570,7 @@ Public Class FrmTerminal
         If _Workmode = "PCisServer" Then
 
             If tcpServerConnectedClient IsNot Nothing AndAlso tcpServerStream IsNot Nothing Then
-                Dim sendThread As New Thread(AddressOf SendAndReceiveResponse)
+                Dim sendThread As New Thread(AddressOf SendToClient)
                 sendThread.IsBackground = True
                 sendThread.Start(cmd)
             End If
@@ -605,7 +604,7 @@ Public Class FrmTerminal
         If _Workmode = "PCisServer" Then
 
             If tcpServerConnectedClient IsNot Nothing AndAlso tcpServerStream IsNot Nothing Then
-                Dim sendThread As New Thread(AddressOf SendAndReceiveResponse)
+                Dim sendThread As New Thread(AddressOf SendToClient)
                 sendThread.IsBackground = True
                 sendThread.Start(cmd)
             End If
