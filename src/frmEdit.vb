@@ -70,37 +70,37 @@ Public Class frmEdit
     ''' so any field not written here keeps the value it had in cData.
     ''' </summary>
     Public Function MakeSendString(cData As String) As String
-        Dim s3 As String = cData
-        s3 = ReplaceString(s3, 5, "02")
-        s3 = ReplaceString(s3, 7, modDeclares.IpToHex(TextBoxIPaddress.Text))
-        s3 = ReplaceString(s3, 15, modDeclares.IpToHex(TextBoxSubNet.Text))
-        s3 = ReplaceString(s3, 23, modDeclares.IpToHex(TextBoxGateway.Text))
+        Dim cPacket As String = cData
+        cPacket = ReplaceString(cPacket, 5, "02")
+        cPacket = ReplaceString(cPacket, 7, modDeclares.IpToHex(TextBoxIPaddress.Text))
+        cPacket = ReplaceString(cPacket, 15, modDeclares.IpToHex(TextBoxSubNet.Text))
+        cPacket = ReplaceString(cPacket, 23, modDeclares.IpToHex(TextBoxGateway.Text))
         ' If the destination is not a plain IPv4 address, the address field keeps its old value
         ' from cData. The text itself is still written at offset 139.
         If modDeclares.IsValidIPv4(TextBoxDestinationIP.Text) Then
-            s3 = ReplaceString(s3, 31, modDeclares.IpToHex(TextBoxDestinationIP.Text))
+            cPacket = ReplaceString(cPacket, 31, modDeclares.IpToHex(TextBoxDestinationIP.Text))
         End If
         ' CType throws on text that is not a whole number. Update and Save config are only enabled
         ' after the port boxes pass IsValidPort.
-        s3 = ReplaceString(s3, 39, modDeclares.DecimalToHex(CType(TextBoxLocalPort.Text, Integer), 4))
-        s3 = ReplaceString(s3, 43, modDeclares.DecimalToHex(CType(TextBoxDestinationPort.Text, Integer), 4))
+        cPacket = ReplaceString(cPacket, 39, modDeclares.DecimalToHex(CType(TextBoxLocalPort.Text, Integer), 4))
+        cPacket = ReplaceString(cPacket, 43, modDeclares.DecimalToHex(CType(TextBoxDestinationPort.Text, Integer), 4))
         ' Combo boxes send their SelectedIndex, not the item text, so the order of Items in the
         ' designer is part of the format. For example, baud index 4 (9600) is sent as "04".
-        s3 = ReplaceString(s3, 47, modDeclares.DecimalToHex(ComboBoxWorkMode.SelectedIndex, 2))
-        s3 = ReplaceString(s3, 69, LabelDeviceID.Text.Replace(":", ""))
-        s3 = ReplaceString(s3, 139, modDeclares.StringToHexWithPadding(TextBoxDestinationIP.Text, 30))
-        s3 = ReplaceString(s3, 81, modDeclares.DecimalToHex(ComboBoxBaudRate.SelectedIndex, 2))
+        cPacket = ReplaceString(cPacket, 47, modDeclares.DecimalToHex(ComboBoxWorkMode.SelectedIndex, 2))
+        cPacket = ReplaceString(cPacket, 69, LabelDeviceID.Text.Replace(":", ""))
+        cPacket = ReplaceString(cPacket, 139, modDeclares.StringToHexWithPadding(TextBoxDestinationIP.Text, 30))
+        cPacket = ReplaceString(cPacket, 81, modDeclares.DecimalToHex(ComboBoxBaudRate.SelectedIndex, 2))
         ' The name is padded with spaces to exactly 9 characters and ends with a null, so it
         ' always takes 10 characters. For example, "ABC" becomes "ABC" plus six spaces plus NUL.
-        s3 = ReplaceString(s3, 83, modDeclares.AsciiToHex(Strings.Left(TextBoxDeviceName.Text.Trim & "         ", 9) & ControlChars.NullChar))
-        s3 = ReplaceString(s3, 103, modDeclares.DecimalToHex(ComboBoxParity.SelectedIndex, 2))
-        s3 = ReplaceString(s3, 119, modDeclares.DecimalToHex(ComboBoxIPmode.SelectedIndex, 2))
-        s3 = ReplaceString(s3, 121, modDeclares.DecimalToHex(ComboBoxFlowControl.SelectedIndex, 2))
-        s3 = ReplaceString(s3, 125, modDeclares.DecimalToHex(ComboBoxDatabits.SelectedIndex, 2))
-        s3 = ReplaceString(s3, 131, modDeclares.IpToHex(TextBoxDNSserverIP.Text))
-        s3 = ReplaceString(s3, 203, modDeclares.DecimalToHex(CType(TextBoxWebConfigPort.Text, Integer), 4))
-        s3 = ReplaceString(s3, 235, modDeclares.DecimalToHex(ComboBoxStopBits.SelectedIndex, 2))
-        Return s3
+        cPacket = ReplaceString(cPacket, 83, modDeclares.AsciiToHex(Strings.Left(TextBoxDeviceName.Text.Trim & "         ", 9) & ControlChars.NullChar))
+        cPacket = ReplaceString(cPacket, 103, modDeclares.DecimalToHex(ComboBoxParity.SelectedIndex, 2))
+        cPacket = ReplaceString(cPacket, 119, modDeclares.DecimalToHex(ComboBoxIPmode.SelectedIndex, 2))
+        cPacket = ReplaceString(cPacket, 121, modDeclares.DecimalToHex(ComboBoxFlowControl.SelectedIndex, 2))
+        cPacket = ReplaceString(cPacket, 125, modDeclares.DecimalToHex(ComboBoxDatabits.SelectedIndex, 2))
+        cPacket = ReplaceString(cPacket, 131, modDeclares.IpToHex(TextBoxDNSserverIP.Text))
+        cPacket = ReplaceString(cPacket, 203, modDeclares.DecimalToHex(CType(TextBoxWebConfigPort.Text, Integer), 4))
+        cPacket = ReplaceString(cPacket, 235, modDeclares.DecimalToHex(ComboBoxStopBits.SelectedIndex, 2))
+        Return cPacket
     End Function
 
 
@@ -109,7 +109,7 @@ Public Class frmEdit
         Dim dataToSend As Byte() = modDeclares.HexStringToByteArray(cHexData)
 
         ' Define the broadcast address and port
-        Dim broadcastAddress As IPAddress = IPAddress.Parse("255.255.255.255")
+        Dim broadcastAddress As IPAddress = IPAddress.Broadcast
         Dim sourcePort As Integer = 64058
         ' &H444 is port 1092.
         Dim destinationPort As Integer = &H444
@@ -318,8 +318,7 @@ Public Class frmEdit
 
         If saveFileDialog.ShowDialog() = DialogResult.OK Then
             Try
-                Dim lines As String = newdata
-                File.WriteAllText(saveFileDialog.FileName, lines)
+                File.WriteAllText(saveFileDialog.FileName, newdata)
                 MessageBox.Show("Settings saved successfully!")
             Catch ex As Exception
                 MessageBox.Show("Error saving file: " & ex.Message)
@@ -330,27 +329,24 @@ Public Class frmEdit
     ''' One handler draws every owner-drawn combo: dark background with white text for the selected
     ''' item, white background with dark text otherwise.
     ''' </summary>
-    Private Sub ComboBoxWorkMode_DrawItem(sender As Object, e As DrawItemEventArgs) Handles ComboBoxIPmode.DrawItem, ComboBoxWorkMode.DrawItem, ComboBoxBaudRate.DrawItem, ComboBoxDatabits.DrawItem, ComboBoxParity.DrawItem, ComboBoxStopBits.DrawItem, ComboBoxFlowControl.DrawItem
+    Private Sub ComboBox_DrawItem(sender As Object, e As DrawItemEventArgs) Handles ComboBoxIPmode.DrawItem, ComboBoxWorkMode.DrawItem, ComboBoxBaudRate.DrawItem, ComboBoxDatabits.DrawItem, ComboBoxParity.DrawItem, ComboBoxStopBits.DrawItem, ComboBoxFlowControl.DrawItem
         ' Index is -1 when there is no item to draw, for example when nothing is selected.
         If e.Index < 0 Then Exit Sub
         Dim combo As ComboBox = CType(sender, ComboBox)
         ' Define colors
         Dim backColor As New SolidBrush(Color.FromArgb(16, 44, 80))
         Dim foreColor As Brush
-        Dim bounds As Rectangle = e.Bounds
-
-        Dim index As Integer = If(e.Index >= 0, e.Index, 0)
 
         ' When the item is selected, draw with dark background and white text
         If (e.State And DrawItemState.Selected) <> 0 Then
-            e.Graphics.FillRectangle(backColor, bounds)
+            e.Graphics.FillRectangle(backColor, e.Bounds)
             foreColor = Brushes.White
-            e.Graphics.DrawString(combo.Items(index).ToString(), e.Font, foreColor, e.Bounds, StringFormat.GenericDefault)
+            e.Graphics.DrawString(combo.Items(e.Index).ToString(), e.Font, foreColor, e.Bounds, StringFormat.GenericDefault)
         Else
             ' When the item is not selected, draw with white background and dark text
-            e.Graphics.FillRectangle(Brushes.White, bounds)
+            e.Graphics.FillRectangle(Brushes.White, e.Bounds)
             foreColor = backColor
-            e.Graphics.DrawString(combo.Items(index).ToString(), e.Font, foreColor, e.Bounds, StringFormat.GenericDefault)
+            e.Graphics.DrawString(combo.Items(e.Index).ToString(), e.Font, foreColor, e.Bounds, StringFormat.GenericDefault)
         End If
         backColor.Dispose()
     End Sub
